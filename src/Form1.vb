@@ -5,7 +5,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' The controls are declared WithEvents, so a method can bind to their events with a Handles
-    ''' clause; of the methods here, only Form1_Load uses one.
+    ''' clause; the button and menu handlers here use one.
     ''' </summary>
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents 新建采集任务ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -66,8 +66,18 @@ Partial Public Class Form1
 #End Region
 #Region " 采集页数管理 "
 
+    ' 保存当前页的设置
+    Friend Sub ButtonSave()
+        Dim j As Integer
+        For j = 1 To 31
+            Textbox(j) = Controls.Find("TextBox" & j, True)(0).Text
+        Next
+        StrTextBox = TextBox1.Text
+        SubSaveCreate()
+    End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         ' All three shared lists are emptied first, so a second preview does not also show
         ' addresses left from the previous run.
         StrUrl.Clear()
@@ -112,7 +122,7 @@ Partial Public Class Form1
     End Sub
 
     '测试采集文章
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim s As 测试窗口
         Dim x As Integer
         Dim texter As String
@@ -151,17 +161,17 @@ Partial Public Class Form1
 #End Region
 #Region " 系统管理模块 "
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         ' These buttons only switch tabs: this one goes to the second tab (index 1), the next to
         ' the third (index 2), and the one after back to the first (index 0).
         TabControl1.SelectedIndex = 1
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         TabControl1.SelectedIndex = 2
     End Sub
 
-    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
         TabControl1.SelectedIndex = 0
     End Sub
 

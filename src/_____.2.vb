@@ -176,7 +176,7 @@ Module 数据库操作
     Sub SubUpdatesList(ByVal DataSet As DataTable)
 
         Form1.ListBox1.DataSource = DataSet
-        Form1.ListBox1.DisplayMember = "配置"
+        Form1.ListBox1.DisplayMember = "任务名称"
         Form1.ListBox1.ValueMember = "任务名称"
 
     End Sub
