@@ -179,6 +179,89 @@ Partial Public Class Form1
     End Sub
 
 #End Region
+#Region " 任务管理 "
+
+    '输入任务名称，名称不合法时提示并返回空
+    Private Function InputTaskName(ByVal StrTitle As String) As String
+        InputTaskName = InputBox("请输入任务名称：", StrTitle)
+        If FunRegular(InputTaskName) Then
+            MsgBox("任务名称只能由字母、数字和汉字组成，且不能为空！")
+            InputTaskName = ""
+        End If
+    End Function
+
+    Private Sub 新建任务ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 新建任务ToolStripMenuItem.Click, 新建采集任务ToolStripMenuItem.Click
+        Dim StrName As String = InputTaskName("新建任务")
+        If StrName <> "" Then NewTask(StrName)
+    End Sub
+
+    '切换任务时重新读取未绑定的设置；设置DataSource时ValueMember尚未设置，此时不读取
+    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+        If ListBox1.ValueMember = "" Then Exit Sub
+        SubList()
+        SubListView()
+        SubRadioButton()
+        SubRadioButton1()
+        SubReleaseObject()
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        ButtonSave()
+    End Sub
+
+    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
+        Dim StrName As String = InputTaskName("复制任务")
+        Try
+            If StrName <> "" Then CopyTask(StrName)
+        Catch d As Exception
+            MsgBox(d.Message)
+        End Try
+    End Sub
+
+    '将当前任务的文章全部设为未发布
+    Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25.Click
+        ExecuteSQL("UPDATE " & TextBox1.Text & " SET 是否已发布= 'Flase'")
+        Taskinformation()
+    End Sub
+
+    Private Sub 导出ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 导出ToolStripMenuItem.Click
+        If SaveFileDialog1.ShowDialog() = DialogResult.OK Then ExportTask(SaveFileDialog1.FileName)
+    End Sub
+
+    Private Sub 导入ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 导入ToolStripMenuItem.Click
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK Then ImportTask(OpenFileDialog1.FileName)
+    End Sub
+
+    Private Sub 压缩数据库ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 压缩数据库ToolStripMenuItem.Click
+        Compress()
+        MsgBox("数据库压缩完成！")
+    End Sub
+
+#End Region
+#Region " 托盘和菜单 "
+
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
+        HideMyForm()
+    End Sub
+
+    Private Sub 聊藏采集器ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 聊藏采集器ToolStripMenuItem.Click
+        ShowMyForm()
+    End Sub
+
+    Private Sub 退出ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 退出ToolStripMenuItem.Click, 退出ToolStripMenuItem1.Click
+        NotifyIcon1.Visible = False
+        Application.Exit()
+    End Sub
+
+    Private Sub 帮助ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 帮助ToolStripMenuItem1.Click, PictureBox1.Click
+        WebBrowser1.Navigate("http://www.collector-home.example")
+    End Sub
+
+    Private Sub 关于ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 关于ToolStripMenuItem.Click
+        MsgBox(Application.ProductName & " " & Application.ProductVersion, , "关于")
+    End Sub
+
+#End Region
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim d As System.Exception

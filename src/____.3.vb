@@ -703,6 +703,30 @@ Module 采集模块
         SubDate(UpTable)
         Form1.ListBox2.SelectedValue = Text1
     End Sub
+    '导出当前任务的采集规则（配置表中的一行，带架构的XML）
+    Sub ExportTask(ByVal StrFile As String)
+        Dim UpTable As DataTable = UpdatesSQL("select * from  配置")
+        For Each Row As DataRow In UpTable.Select()
+            If Trim(Row.Item("任务名称")) <> Trim(Form1.ListBox1.SelectedValue) Then UpTable.Rows.Remove(Row)
+        Next
+        UpTable.TableName = "配置"
+        UpTable.WriteXml(StrFile, XmlWriteMode.WriteSchema)
+    End Sub
+    '导入采集规则，只加入尚未存在的任务和它的文章表
+    Sub ImportTask(ByVal StrFile As String)
+        Dim UpTable As New DataTable
+        UpTable.ReadXml(StrFile)
+        For Each Row As DataRow In UpTable.Rows
+            Dim Text1 As String = Trim(Row.Item("任务名称"))
+            ExecuteSQL("SELECT 任务名称 FROM 配置 WHERE 任务名称 = ?", Text1)
+            If ObjSave = "" And Not FunRegular(Text1) Then
+                ExecuteSQL("CREATE TABLE " & Text1 & "(编号 long,网址 char(225) ,文章标题 char(225),文章内容 Memo,是否已发布 text,是否有分页 text,primary key(网址))")
+                Row.Item("采集文章总数") = "0" : Row.Item("已发布文章数") = "0" : Row.Item("未发布文章数") = "0"
+                ExecuteSQL("Insert Into 配置 Values(?" & Replace(Space(47), " ", ",?") & ")", Row.ItemArray)
+            End If
+        Next
+        Taskinformation()
+    End Sub
     Function FunRegular(ByVal StrInput As String) As Boolean '判断是否属于数字字母和汉字个字符
         FunRegular = False
 

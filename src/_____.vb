@@ -110,13 +110,13 @@ Module 字符串处理
         If Form1.ListBox1.SelectedValue <> "" Then
             ExecuteSQL("SELECT 发布选项 FROM 配置 WHERE 任务名称='" & Replace(CStr(Form1.ListBox1.SelectedValue), "'", "''") & "'")
             Dim StrRadio As String = ObjSave.ToString
-            ' 只发布不采集 matches but selects no button, and so does any other value.
+            ' Any other value selects no button.
             If StrRadio = "只采集不发布" Then
                 Form1.RadioButton6.Checked = True
             ElseIf StrRadio = "采集后全部发布" Then
                 Form1.RadioButton7.Checked = True
             ElseIf StrRadio = "只发布不采集" Then
-
+                Form1.RadioButton8.Checked = True
             End If
         End If
     End Sub

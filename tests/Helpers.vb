@@ -19,3 +19,14 @@ Module Helpers
         Return f
     End Function
 End Module
+
+Module Rows
+    ' One article row in a task's table, as the collecting routines store it.
+    Sub AddRow(ByVal Task As String, ByVal Number As Integer, ByVal Published As String, Optional ByVal Paged As String = "Flase")
+        ExecuteSQL("Insert Into " & Task & " (编号,网址,文章标题,文章内容,是否已发布,是否有分页) Values(?,?,?,?,?,?)", Number, "http://a/" & Number, "标题" & Number, "内容" & Number, Published, Paged)
+    End Sub
+
+    Function Count(ByVal Task As String, Optional ByVal Where As String = "1=1") As Integer
+        Return UpdatesSQL("select * from " & Task & " where " & Where).Rows.Count
+    End Function
+End Module
