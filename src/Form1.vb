@@ -158,6 +158,23 @@ Partial Public Class Form1
         End Try
     End Sub
 
+    '测试采集内容
+    Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
+        Dim s As 测试窗口
+        Dim d As Exception
+        Try
+            ButtonSave()
+            CharListView()
+            StrTextBox = TextBox1.Text
+            SubGatherContent1(TextBox22.Text, TextBox13.Text, TextBox14.Text, TextBox15.Text, TextBox16.Text, TextBox17.Text, TextBox18.Text, TextBox19.Text, TextBox20.Text)
+            s = New 测试窗口
+            s.WebBrowser1.DocumentText = "标题：" & StrTitle & "<BR>内容：<BR>" & StrContent & "<BR>下一页：" & StrNextPageUrl
+            s.Show()
+        Catch d
+            MsgBox(d.Message)
+        End Try
+    End Sub
+
 #End Region
 #Region " 系统管理模块 "
 
@@ -180,6 +197,22 @@ Partial Public Class Form1
 
 #End Region
 #Region " 任务管理 "
+
+    '按发布选项执行当前任务
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Try
+            StrTextBox = TextBox1.Text
+            Select Case FunSqlSelect(StrTextBox, "发布选项")
+                Case "只采集不发布"
+                    SubGather()
+                Case "采集后全部发布"
+                    SubGather()
+            End Select
+            ListBox1.SelectedValue = StrTextBox
+        Catch d As Exception
+            MsgBox(d.Message)
+        End Try
+    End Sub
 
     '输入任务名称，名称不合法时提示并返回空
     Private Function InputTaskName(ByVal StrTitle As String) As String
@@ -220,8 +253,10 @@ Partial Public Class Form1
 
     '将当前任务的文章全部设为未发布
     Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25.Click
-        ExecuteSQL("UPDATE " & TextBox1.Text & " SET 是否已发布= 'Flase'")
+        StrTextBox = TextBox1.Text
+        ExecuteSQL("UPDATE " & StrTextBox & " SET 是否已发布= 'Flase'")
         Taskinformation()
+        ListBox1.SelectedValue = StrTextBox
     End Sub
 
     Private Sub 导出ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 导出ToolStripMenuItem.Click

@@ -65,7 +65,7 @@ Module 采集模块
     Function StrCut(ByVal StrContent1, ByVal StrStart, ByVal StrEnd) As String
         Dim StrContent As String = StrContent1
         On Error Resume Next
-        Dim FirstNumber, LastNumber As String
+        Dim FirstNumber, LastNumber As Integer
         FirstNumber = Int(InStr(StrContent, StrStart) + Len(StrStart))
         LastNumber = Int(InStr(FirstNumber, StrContent, StrEnd))
         StrCut = Mid(StrContent, FirstNumber, LastNumber - FirstNumber)
@@ -553,6 +553,27 @@ Module 采集模块
             End If
         End If
 
+    End Sub
+    '采集当前任务（StrTextBox）：列表页 → 文章网址 → 文章内容
+    Sub SubGather()
+        StrUrl.Clear()
+        StrUrl1.Clear()
+        PubArrList.Clear()
+        If FunSqlSelect(StrTextBox, "网址范围") <> "" Then
+            PagNumber(FunSqlSelect(StrTextBox, "网址范围"), FunSqlSelect(StrTextBox, "开始页码"), FunSqlSelect(StrTextBox, "结束页码"), FunSqlSelect(StrTextBox, "每页递增"))
+        End If
+        FunList()
+        StrUrl.AddRange(PubArrList)
+        CharListView()
+        For Each StrListUrl As String In StrUrl
+            ThroughTitle(FunSqlSelect(StrTextBox, "开始范围"), FunSqlSelect(StrTextBox, "结束范围"), StrListUrl, FunSqlSelect(StrTextBox, "必须包含"), FunSqlSelect(StrTextBox, "不能包含"), FunSqlSelect(StrTextBox, "每页文章"))
+        Next
+        ExecuteSQL("SELECT MAX(编号) FROM " & StrTextBox)
+        LonMax = If(IsDBNull(ObjSave), 0, ObjSave)
+        For Each StrArticleUrl As String In StrUrl1
+            SubGatherContent2(StrArticleUrl, FunSqlSelect(StrTextBox, "标题开始字符"), FunSqlSelect(StrTextBox, "标题结束字符"), FunSqlSelect(StrTextBox, "需替换字符"), FunSqlSelect(StrTextBox, "替换后字符"), FunSqlSelect(StrTextBox, "内容开始字符"), FunSqlSelect(StrTextBox, "内容结束字符"), FunSqlSelect(StrTextBox, "分页开始字符"), FunSqlSelect(StrTextBox, "分页结束字符"))
+        Next
+        Taskinformation()
     End Sub
     Sub Taskinformation()
         Dim Tbu1 As DataTable

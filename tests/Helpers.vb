@@ -30,3 +30,19 @@ Module Rows
         Return UpdatesSQL("select * from " & Task & " where " & Where).Rows.Count
     End Function
 End Module
+
+' The stand-in site and forum (stubs/discuz), started once on a free port.
+Module Site
+    Private Port As Integer
+
+    Function Url(ByVal Path As String) As String
+        If Port = 0 Then
+            Dim Probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            Probe.Start()
+            Port = CType(Probe.LocalEndpoint, Net.IPEndPoint).Port
+            Probe.Stop()
+            Discuz.Server.Start(Port)
+        End If
+        Return "http://127.0.0.1:" & Port & "/" & Path
+    End Function
+End Module
