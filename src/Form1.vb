@@ -207,6 +207,9 @@ Partial Public Class Form1
                     SubGather()
                 Case "采集后全部发布"
                     SubGather()
+                    SubReleaseAll()
+                Case "只发布不采集"
+                    SubReleaseAll()
             End Select
             ListBox1.SelectedValue = StrTextBox
         Catch d As Exception

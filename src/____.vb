@@ -219,4 +219,31 @@ Module 发布模块
             Application.DoEvents()
         Loop
     End Sub
+    '发布当前任务（StrTextBox）中未发布的文章；上一行有分页的文章在论坛中作为回复发布
+    Public Sub SubReleaseAll()
+        Dim DtRelease As DataTable = UpdatesSQL("select * from " & StrTextBox & " order by 编号")
+        Dim BooPage As Boolean = False
+        LonMax = 0
+        Form1.ProgressBar1.Value = 0
+        Form1.ProgressBar1.Maximum = DtRelease.Select("是否已发布 <> 'True'").Length
+        For Each Row As DataRow In DtRelease.Rows
+            If Row.Item("是否已发布") <> "True" Then
+                采集模块.StrTitle = Row.Item("文章标题")
+                采集模块.StrContent = Row.Item("文章内容")
+                LonNumber = Row.Item("编号")
+                Select Case FunSqlSelect(StrTextBox, "发布对象")
+                    Case "发布到门户"
+                        SubReleasePortal(FunSqlSelect(StrTextBox, "发帖地址"), "", FunSqlSelect(StrTextBox, "DiscuZ版本"))
+                    Case "发布到论坛"
+                        If BooPage Then
+                            StrReleaseReply()
+                        Else
+                            StrRelease(FunSqlSelect(StrTextBox, "发帖地址"))
+                        End If
+                End Select
+            End If
+            BooPage = Row.Item("是否有分页") = "True"
+        Next
+        Taskinformation()
+    End Sub
 End Module

@@ -85,7 +85,7 @@ Public Class WebBrowser
         For Each Child As HAP.HtmlNode In Node.ChildNodes
             Text &= Render(Child)
         Next
-        If Regex.IsMatch(Node.Name, "^(br|p|div|h\d|li|tr|table|form|ul|ol|title|pre|blockquote)$") Then Text &= vbCrLf
+        If Regex.IsMatch(Node.Name, "^(br|p|div|h\d|li|tr|table|form|ul|ol|title|pre|blockquote)$") Then Text = vbCrLf & Text & vbCrLf
         Return Text
     End Function
 End Class
