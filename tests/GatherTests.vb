@@ -69,4 +69,17 @@ Public Class GatherTests
         f.Button1.PerformClick()
         Assert.Equal(5, Count("t"))
     End Sub
+    <Fact>
+    Sub Button23ShowsTheArticleInATestWindow()
+        SiteTask("t")
+        Dim f As Form1 = Reopen()
+        f.TabControl1.SelectedIndex = 1
+        f.TextBox22.Text = Url("art_2.html")
+        f.Button23.PerformClick()
+        Dim Shown As String = Application.OpenForms.OfType(Of 测试窗口)().Last().WebBrowser1.Text
+        Assert.Contains("标题：第二篇文章", Shown)
+        Assert.Contains("这是第二篇文章的第一页。", Shown)
+        Assert.Contains("下一页：" & Url("art_2_2.html"), Shown)
+        Assert.Equal(Url("art_2.html"), FunSqlSelect("t", "测试网址内容"))
+    End Sub
 End Class

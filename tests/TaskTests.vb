@@ -117,4 +117,29 @@ Public Class TaskTests
         Assert.Equal("任务一", Trim(FunSqlSelect("任务一", "任务名称")))
         Assert.Equal(1, Count("任务一"))
     End Sub
+    <Fact>
+    Sub TabButtonsWalkTheTabs()
+        Dim f As Form1 = Fresh()
+        f.Button5.PerformClick()
+        Assert.Equal(1, f.TabControl1.SelectedIndex)
+        f.Button11.PerformClick()
+        Assert.Equal(2, f.TabControl1.SelectedIndex)
+        f.Button17.PerformClick()
+        Assert.Equal(0, f.TabControl1.SelectedIndex)
+    End Sub
+
+    <Fact>
+    Sub TrayHidesAndShowsTheWindowAndHelpOpensTheHomePage()
+        Dim f As Form1 = Fresh()
+        f.ToolStripMenuItem1.PerformClick()
+        Assert.False(f.Visible)
+        Assert.True(f.NotifyIcon1.Visible)
+        Assert.Same(f.ContextMenuStrip1, f.NotifyIcon1.ContextMenuStrip)
+        f.聊藏采集器ToolStripMenuItem.PerformClick()
+        Assert.True(f.Visible)
+        f.WebBrowser1.Navigate(Url("list_1.html"))
+        f.帮助ToolStripMenuItem1.PerformClick()
+        Assert.Equal("http://www.collector-home.example/", f.WebBrowser1.Url.AbsoluteUri)
+        f.NotifyIcon1.Visible = False
+    End Sub
 End Class
