@@ -211,7 +211,6 @@ Partial Public Class Form1
                 Case "只发布不采集"
                     SubReleaseAll()
             End Select
-            ListBox1.SelectedValue = StrTextBox
         Catch d As Exception
             MsgBox(d.Message)
         End Try
@@ -256,10 +255,8 @@ Partial Public Class Form1
 
     '将当前任务的文章全部设为未发布
     Private Sub Button25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button25.Click
-        StrTextBox = TextBox1.Text
-        ExecuteSQL("UPDATE " & StrTextBox & " SET 是否已发布= 'Flase'")
+        ExecuteSQL("UPDATE " & TextBox1.Text & " SET 是否已发布= 'Flase'")
         Taskinformation()
-        ListBox1.SelectedValue = StrTextBox
     End Sub
 
     Private Sub 导出ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 导出ToolStripMenuItem.Click

@@ -576,6 +576,8 @@ Module 采集模块
         Taskinformation()
     End Sub
     Sub Taskinformation()
+        '重新绑定后仍选中原来的任务
+        Dim ObjSelected As Object = Form1.ListBox1.SelectedValue
         Dim Tbu1 As DataTable
         Tbu1 = UpdatesSQL("select * from  配置")
         Dim Tb2, Tb3 As DataTable
@@ -596,6 +598,7 @@ Module 采集模块
         Tbu1 = UpdatesSQL("select * from  配置")
         SubUpdatesList(Tbu1)
         SubDate(Tbu1)
+        If ObjSelected IsNot Nothing Then Form1.ListBox1.SelectedValue = ObjSelected
 
     End Sub
     Sub SubGatherContent4(ByVal StrSorceUrl As String, ByVal StrStartTitle As String, ByVal StrEndTitle As String, ByVal StrReplaceOldTitle As String, ByVal StrReplaceNewTitle As String, ByVal StrStartContent As String, ByVal StrEndContent As String, ByVal StrStartPage As String, ByVal StrEndPage As String)
