@@ -223,17 +223,29 @@ Module 发布模块
     Public Sub SubReleaseAll()
         Dim DtRelease As DataTable = UpdatesSQL("select * from " & StrTextBox & " order by 编号")
         Dim BooPage As Boolean = False
+        Dim StrTarget As String = FunSqlSelect(StrTextBox, "发布对象")
+        Dim StrVersion As String = FunSqlSelect(StrTextBox, "DiscuZ版本")
+        Dim StrPage As String = "", StrPageTitle As String = "", LonPageFirst As Long
         LonMax = 0
         Form1.ProgressBar1.Value = 0
-        Form1.ProgressBar1.Maximum = DtRelease.Select("是否已发布 <> 'True'").Length
+        Form1.ProgressBar1.Maximum = DtRelease.Select("是否已发布 <> 'True'" & If(StrTarget = "发布到门户", " AND 是否有分页 <> 'True'", "")).Length
         For Each Row As DataRow In DtRelease.Rows
             If Row.Item("是否已发布") <> "True" Then
                 采集模块.StrTitle = Row.Item("文章标题")
                 采集模块.StrContent = Row.Item("文章内容")
                 LonNumber = Row.Item("编号")
-                Select Case FunSqlSelect(StrTextBox, "发布对象")
+                Select Case StrTarget
                     Case "发布到门户"
-                        SubReleasePortal(FunSqlSelect(StrTextBox, "发帖地址"), "", FunSqlSelect(StrTextBox, "DiscuZ版本"))
+                        ' A page with a next page is held and goes before that page's content, under the first page's title.
+                        If Row.Item("是否有分页") = "True" Then
+                            If StrPage = "" Then StrPageTitle = 采集模块.StrTitle : LonPageFirst = LonNumber
+                            StrPage &= If(StrPage = "", "", If(StrVersion = "Discuz! X2", "###NextPage###", "<DIV><BR><STRONG>##########NextPage##########</STRONG><BR><BR></DIV>")) & 采集模块.StrContent
+                        Else
+                            If StrPage <> "" Then 采集模块.StrTitle = StrPageTitle
+                            SubReleasePortal(FunSqlSelect(StrTextBox, "发帖地址"), StrPage, StrVersion)
+                            If StrPage <> "" Then ExecuteSQL("UPDATE " & StrTextBox & " SET 是否已发布= 'True' WHERE 编号 >= ? AND 编号 < ?", LonPageFirst, LonNumber)
+                            StrPage = ""
+                        End If
                     Case "发布到论坛"
                         If BooPage Then
                             StrReleaseReply()

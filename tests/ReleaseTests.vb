@@ -5,7 +5,7 @@ Public Class ReleaseTests
     Private Function Publish(ByVal Target As String, ByVal Address As String, ByVal Published As String) As List(Of Post)
         Fresh()
         NewTask("t")
-        ExecuteSQL("UPDATE 配置 SET 发布对象=?, 发帖地址=?, 发布选项='只发布不采集' WHERE 任务名称='t'", Target, Url(Address))
+        ExecuteSQL("UPDATE 配置 SET 发布对象=?, 发帖地址=?, 发布选项='只发布不采集', DiscuZ版本='Discuz! X2' WHERE 任务名称='t'", Target, Url(Address))
         AddRow("t", 1, Published)
         AddRow("t", 2, Published, "True")
         AddRow("t", 3, Published)
@@ -14,6 +14,7 @@ Public Class ReleaseTests
         f.Button1.PerformClick()
         Assert.Equal(3, Count("t", "是否已发布='True'"))
         Assert.Equal("2", f.Release.Text)
+        Assert.Equal(f.ProgressBar1.Maximum, f.ProgressBar1.Value)
         Return Server.Posts.GetRange(Before, Server.Posts.Count - Before)
     End Function
 
@@ -28,11 +29,11 @@ Public Class ReleaseTests
     End Sub
 
     <Fact>
-    Sub PortalArticlesWithTitleAndContent()
+    Sub PortalPagedArticleAsOneWithThePageBreak()
         Dim Posts As List(Of Post) = Publish("发布到门户", "portal.php?mod=portalcp&ac=article", "Flase")
-        Assert.Equal({"article", "article", "article"}, Posts.Select(Function(p) p.Kind))
-        Assert.Equal({"标题1", "标题2", "标题3"}, Posts.Select(Function(p) p.Title))
-        Assert.Equal("<DIV>内容2</DIV>", Posts(1).Content)
+        Assert.Equal({"article", "article"}, Posts.Select(Function(p) p.Kind))
+        Assert.Equal({"标题1", "标题2"}, Posts.Select(Function(p) p.Title))
+        Assert.Equal({"<DIV>内容1</DIV>", "<DIV>内容2###NextPage###内容3</DIV>"}, Posts.Select(Function(p) p.Content))
     End Sub
 
     <Fact>
