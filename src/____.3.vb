@@ -341,7 +341,7 @@ Module 采集模块
                 StrTsg = RegexObj1.Match(StrSorceUrl) '获取需要的内容
                 SrcUrlHead = StrTsg.Value
                 StrContent = StrContent.Replace(PicUrl, SrcUrlHead & PicUrl)
-                StrTsg = StrTsg.NextMatch() '寻找下一个
+                StrTsg = RegexPic.Match(StrContent).NextMatch() '寻找下一个
                 While StrTsg.Success
                     PicUrl = StrTsg.Value
                     If Mid(PicUrl, 1, 7) <> "http://" Then
@@ -492,7 +492,7 @@ Module 采集模块
                 StrTsg = RegexObj1.Match(StrSorceUrl) '获取需要的内容
                 SrcUrlHead = StrTsg.Value
                 StrContent = StrContent.Replace(PicUrl, SrcUrlHead & PicUrl)
-                StrTsg = StrTsg.NextMatch() '寻找下一个
+                StrTsg = RegexPic.Match(StrContent).NextMatch() '寻找下一个
                 While StrTsg.Success
                     PicUrl = StrTsg.Value
                     If Mid(PicUrl, 1, 7) <> "http://" Then
@@ -531,12 +531,12 @@ Module 采集模块
         RegexObj = New Regex("(?<=" & StrStartPage & ")\S+(?=" & StrEndPage & ")", RegexOptions.IgnoreCase) '设置捕获内容
         AAA = RegexObj.Match(StrBody) '获取需要的内容
 
-        If AAA.Success Then
+        If AAA.Success And StrStartPage <> "" And StrEndPage <> "" Then
             StrNextPageUrl = HttpUtility.HtmlDecode(AAA.Value)
         Else
             StrNextPageUrl = ""
         End If
-        If Form1.CheckBox4.Checked Then
+        If Form1.CheckBox4.Checked And StrNextPageUrl <> "" Then
             RegexObj = New Regex("\S+/")
             Strhttp_Head = RegexObj.Match(StrSorceUrl).Value
             StrNextPageUrl = Strhttp_Head & AAA.Value

@@ -42,6 +42,7 @@ Public Class GatherTests
         Assert.Equal("第3篇文章", StrTitle)
         Assert.Contains("来源：样例站。", StrContent)
         Assert.Contains("<img src=""" & Url("images/pic.gif") & """>", StrContent)
+        Assert.Contains("<img src=""" & Url("images/pic2.gif") & """>", StrContent)
         Assert.DoesNotContain("<a href", StrContent)
         Assert.DoesNotContain("<iframe", StrContent)
         Assert.DoesNotContain("<script", StrContent)
@@ -51,6 +52,7 @@ Public Class GatherTests
         SubGatherContent1(Url("art_3.html"), "<h1>", "</h1>", "", "", "<!--content-->", "<!--/content-->", "", "")
         Assert.Contains("<a href=""http://www.example.com/"">", StrContent)
         Assert.Contains("<script>", StrContent)
+        Assert.Equal("", StrNextPageUrl)
     End Sub
 
     <Fact>
@@ -64,6 +66,8 @@ Public Class GatherTests
         Assert.Equal({"Flase", "True", "Flase", "Flase"}, Rows.AsEnumerable().Select(Function(r) r("是否有分页")))
         Assert.Equal("第二篇文章(1)", Trim(Rows(2)("文章标题")))
         Assert.Contains("第二页", Rows(2)("文章内容"))
+        Assert.Contains("<img src=""" & Url("images/pic.gif") & """>", Rows(3)("文章内容"))
+        Assert.Contains("<img src=""" & Url("images/pic2.gif") & """>", Rows(3)("文章内容"))
         Assert.Equal("4", f.Total.Text)
         Assert.Equal("3", f.NoRelease.Text)
         f.Button1.PerformClick()
@@ -81,5 +85,8 @@ Public Class GatherTests
         Assert.Contains("这是第二篇文章的第一页。", Shown)
         Assert.Contains("下一页：" & Url("art_2_2.html"), Shown)
         Assert.Equal(Url("art_2.html"), FunSqlSelect("t", "测试网址内容"))
+        f.TextBox22.Text = Url("art_1.html")
+        f.Button23.PerformClick()
+        Assert.EndsWith("下一页：", Application.OpenForms.OfType(Of 测试窗口)().Last().WebBrowser1.Text.TrimEnd())
     End Sub
 End Class
