@@ -72,7 +72,6 @@ Partial Public Class Form1
         For j = 1 To 31
             Textbox(j) = Controls.Find("TextBox" & j, True)(0).Text
         Next
-        StrTextBox = TextBox1.Text
         SubSaveCreate()
     End Sub
 

@@ -565,13 +565,19 @@ Module 采集模块
         FunList()
         StrUrl.AddRange(PubArrList)
         CharListView()
+        Dim StrStartRange As String = FunSqlSelect(StrTextBox, "开始范围"), StrEndRange As String = FunSqlSelect(StrTextBox, "结束范围")
+        Dim StrContain As String = FunSqlSelect(StrTextBox, "必须包含"), StrNotincluded As String = FunSqlSelect(StrTextBox, "不能包含"), StrNumber As String = FunSqlSelect(StrTextBox, "每页文章")
         For Each StrListUrl As String In StrUrl
-            ThroughTitle(FunSqlSelect(StrTextBox, "开始范围"), FunSqlSelect(StrTextBox, "结束范围"), StrListUrl, FunSqlSelect(StrTextBox, "必须包含"), FunSqlSelect(StrTextBox, "不能包含"), FunSqlSelect(StrTextBox, "每页文章"))
+            ThroughTitle(StrStartRange, StrEndRange, StrListUrl, StrContain, StrNotincluded, StrNumber)
         Next
         ExecuteSQL("SELECT MAX(编号) FROM " & StrTextBox)
         LonMax = If(IsDBNull(ObjSave), 0, ObjSave)
+        Dim StrStartTitle As String = FunSqlSelect(StrTextBox, "标题开始字符"), StrEndTitle As String = FunSqlSelect(StrTextBox, "标题结束字符")
+        Dim StrReplaceOldTitle As String = FunSqlSelect(StrTextBox, "需替换字符"), StrReplaceNewTitle As String = FunSqlSelect(StrTextBox, "替换后字符")
+        Dim StrStartContent As String = FunSqlSelect(StrTextBox, "内容开始字符"), StrEndContent As String = FunSqlSelect(StrTextBox, "内容结束字符")
+        Dim StrStartPage As String = FunSqlSelect(StrTextBox, "分页开始字符"), StrEndPage As String = FunSqlSelect(StrTextBox, "分页结束字符")
         For Each StrArticleUrl As String In StrUrl1
-            SubGatherContent2(StrArticleUrl, FunSqlSelect(StrTextBox, "标题开始字符"), FunSqlSelect(StrTextBox, "标题结束字符"), FunSqlSelect(StrTextBox, "需替换字符"), FunSqlSelect(StrTextBox, "替换后字符"), FunSqlSelect(StrTextBox, "内容开始字符"), FunSqlSelect(StrTextBox, "内容结束字符"), FunSqlSelect(StrTextBox, "分页开始字符"), FunSqlSelect(StrTextBox, "分页结束字符"))
+            SubGatherContent2(StrArticleUrl, StrStartTitle, StrEndTitle, StrReplaceOldTitle, StrReplaceNewTitle, StrStartContent, StrEndContent, StrStartPage, StrEndPage)
         Next
         Taskinformation()
     End Sub

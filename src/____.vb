@@ -225,6 +225,7 @@ Module 发布模块
         Dim BooPage As Boolean = False
         Dim StrTarget As String = FunSqlSelect(StrTextBox, "发布对象")
         Dim StrVersion As String = FunSqlSelect(StrTextBox, "DiscuZ版本")
+        Dim StrReleaseUrl As String = FunSqlSelect(StrTextBox, "发帖地址")
         Dim StrPage As String = "", StrPageTitle As String = "", LonPageFirst As Long
         LonMax = 0
         Form1.ProgressBar1.Value = 0
@@ -242,7 +243,7 @@ Module 发布模块
                             StrPage &= If(StrPage = "", "", If(StrVersion = "Discuz! X2", "###NextPage###", "<DIV><BR><STRONG>##########NextPage##########</STRONG><BR><BR></DIV>")) & 采集模块.StrContent
                         Else
                             If StrPage <> "" Then 采集模块.StrTitle = StrPageTitle
-                            SubReleasePortal(FunSqlSelect(StrTextBox, "发帖地址"), StrPage, StrVersion)
+                            SubReleasePortal(StrReleaseUrl, StrPage, StrVersion)
                             If StrPage <> "" Then ExecuteSQL("UPDATE " & StrTextBox & " SET 是否已发布= 'True' WHERE 编号 >= ? AND 编号 < ?", LonPageFirst, LonNumber)
                             StrPage = ""
                         End If
@@ -250,7 +251,7 @@ Module 发布模块
                         If BooPage Then
                             StrReleaseReply()
                         Else
-                            StrRelease(FunSqlSelect(StrTextBox, "发帖地址"))
+                            StrRelease(StrReleaseUrl)
                         End If
                 End Select
             End If
