@@ -103,6 +103,7 @@ Partial Public Class Form1
             ' The preview is modal, so the main form waits here until the test window is closed,
             ' and Me.Show then brings the main form back.
             ts1.ShowDialog()
+            ts1.Dispose()
             Me.Show()
         Catch d1
             ' Any exception from saving, building the range or showing the window ends up here as

@@ -41,9 +41,10 @@ Module 采集模块
         Try
             Dim s As StreamReader
             Dim request As HttpWebRequest = DirectCast(WebRequest.Create(URL), HttpWebRequest)
-            Dim response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
-            s = New StreamReader(response.GetResponseStream(), System.Text.Encoding.GetEncoding(Coding))
-            GetBody1 = s.ReadToEnd()
+            Using response As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+                s = New StreamReader(response.GetResponseStream(), System.Text.Encoding.GetEncoding(Coding))
+                GetBody1 = s.ReadToEnd()
+            End Using
         Catch ex As Exception
             MsgBox("与目标网站连接失败，请检查网络！")
         End Try
@@ -66,6 +67,7 @@ Module 采集模块
         Dim StrContent As String = StrContent1
         On Error Resume Next
         Dim FirstNumber, LastNumber As Integer
+        If InStr(StrContent, StrStart) = 0 Then Exit Function
         FirstNumber = Int(InStr(StrContent, StrStart) + Len(StrStart))
         LastNumber = Int(InStr(FirstNumber, StrContent, StrEnd))
         StrCut = Mid(StrContent, FirstNumber, LastNumber - FirstNumber)
@@ -101,7 +103,7 @@ Module 采集模块
         j = 1
         NumStart = Int(InStr(StrOneself, StrStrUrl) + Len(StrStrUrl))
         NumEnd = Int(InStr(NumStart, StrOneself, StrEndUrl))
-        If StrEndUrl <> "" And NumEnd Then
+        If StrEndUrl <> "" And NumEnd And InStr(StrOneself, StrStrUrl) > 0 Then
             StrOneself = Mid(StrOneself, NumStart, NumEnd - NumStart)
         End If
 
@@ -201,10 +203,10 @@ Module 采集模块
             '重复检查
             For m = 0 To StrUrl1.Count - 1
                 If StrUrl1(m) = HttpUtility.HtmlDecode(StrBegin) Then
-                    Exit Sub
+                    Exit For
                 End If
             Next
-            StrUrl1.Add(HttpUtility.HtmlDecode(StrBegin))     '加入集合
+            If m = StrUrl1.Count Then StrUrl1.Add(HttpUtility.HtmlDecode(StrBegin))     '加入集合
         Next n
     End Sub
 
@@ -224,7 +226,7 @@ Module 采集模块
         StrContent = StrCut(StrBody, StrStartContent, StrEndContent)
         If ArrItems.Count > 0 Then
             For Num = 0 To ArrItems.Count - 1
-                StrContent = Replace(StrContent, ArrItems(Num).Text, ArrSubItems(Num).Text)
+                StrContent = Replace(StrContent, ArrItems(Num), ArrSubItems(Num))
             Next Num
         End If
 
@@ -238,13 +240,13 @@ Module 采集模块
         If StrContent = "" Then Exit Sub
         StrTitle = Replace(StrTitle, "'", "''")
         StrContent = Replace(StrContent, "'", "''")
-        RegexObj = New Regex("(?<=" & StrStartPage & ")\S+(?=" & StrEndPage & ")", RegexOptions.IgnoreCase) '设置捕获内容
+        RegexObj = New Regex("(?<=" & Regex.Escape(StrStartPage) & ")\S+(?=" & Regex.Escape(StrEndPage) & ")", RegexOptions.IgnoreCase) '设置捕获内容
         strNumStart = RegexObj.Match(StrBody) '获取需要的内容
 
         ExecuteSQL("select 网址 from " & StrTextBox & " where 网址='" & Replace(StrSorceUrl, "'", "''") & "'")
         If ObjSave <> "" Then Exit Sub
         LonMax = LonMax + 1
-        If strNumStart.Success Then '查找成功
+        If strNumStart.Success And StrStartPage <> "" And StrEndPage <> "" Then '查找成功
             ExecuteSQL("Insert Into " & StrTextBox & " (编号,网址,文章标题,文章内容,是否已发布,是否有分页) Values('" & LonMax & "','" & Replace(StrSorceUrl, "'", "''") & "','" & StrTitle & "','" & StrContent & "','" & "Flase','True')")
             StrRelease(FunSqlSelect(StrTextBox, "发帖地址"))
         Else
@@ -253,18 +255,18 @@ Module 采集模块
         End If
         '获取下一页
         Dim Strhttp1 As String
-        StrNextPageUrl = strNumStart.Value
+        StrNextPageUrl = HttpUtility.HtmlDecode(strNumStart.Value)
         If FunSqlSelect(StrTextBox, "网址自动获取前缀") = True Then
             RegexObj = New Regex("\S+/")
             Strhttp1 = RegexObj.Match(StrSorceUrl).Value
-            StrNextPageUrl = Strhttp1 & strNumStart.Value
+            StrNextPageUrl = Strhttp1 & HttpUtility.HtmlDecode(strNumStart.Value)
         End If
 
         If FunSqlSelect(StrTextBox, "增加前缀") <> "" Then
-            StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & strNumStart.Value
+            StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & HttpUtility.HtmlDecode(strNumStart.Value)
         End If
 
-        If strNumStart.Success Then
+        If strNumStart.Success And StrStartPage <> "" And StrEndPage <> "" Then
 
             IntPage = IntPage + 1
             SubGatherContent3(StrNextPageUrl, StrStartTitle, StrEndTitle, StrReplaceOldTitle, StrReplaceNewTitle, StrStartContent, StrEndContent, StrStartPage, StrEndPage)
@@ -297,7 +299,7 @@ Module 采集模块
         '获得标题
         StrTitle = StrCut(StrBody, StrStartTitle, StrEndTitle)
 
-        HttpUtility.HtmlDecode(StrTitle)
+        StrTitle = HttpUtility.HtmlDecode(Replace(StrTitle, "&nbsp;", " "))
         StrTitle = Replace(StrTitle, "&nbsp;", " ")
         StrTitle = Replace(StrTitle, "&quot;", """")
 
@@ -388,7 +390,7 @@ Module 采集模块
         End If
 
 
-        RegexObj = New Regex("(?<=" & StrStartPage & ")\S+(?=" & StrEndPage & ")", RegexOptions.IgnoreCase) '设置捕获内容
+        RegexObj = New Regex("(?<=" & Regex.Escape(StrStartPage) & ")\S+(?=" & Regex.Escape(StrEndPage) & ")", RegexOptions.IgnoreCase) '设置捕获内容
         AAA = RegexObj.Match(StrBody) '获取需要的内容
 
         ExecuteSQL("select 网址 from " & StrTextBox & " where 网址='" & Replace(StrSorceUrl, "'", "''") & "'")
@@ -409,11 +411,11 @@ Module 采集模块
             If FunSqlSelect(StrTextBox, "网址自动获取前缀") = True Then
                 RegexObj1 = New Regex("\S+/")
                 Strhttp_Head = RegexObj1.Match(StrSorceUrl).Value
-                StrNextPageUrl = Strhttp_Head & AAA.Value
+                StrNextPageUrl = Strhttp_Head & HttpUtility.HtmlDecode(AAA.Value)
             End If
 
             If FunSqlSelect(StrTextBox, "增加前缀") <> "" Then
-                StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & AAA.Value
+                StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & HttpUtility.HtmlDecode(AAA.Value)
             End If
 
             '过滤非法字符
@@ -528,7 +530,7 @@ Module 采集模块
             StrContent = RegexObj.Replace(StrContent, "")
         End If
 
-        RegexObj = New Regex("(?<=" & StrStartPage & ")\S+(?=" & StrEndPage & ")", RegexOptions.IgnoreCase) '设置捕获内容
+        RegexObj = New Regex("(?<=" & Regex.Escape(StrStartPage) & ")\S+(?=" & Regex.Escape(StrEndPage) & ")", RegexOptions.IgnoreCase) '设置捕获内容
         AAA = RegexObj.Match(StrBody) '获取需要的内容
 
         If AAA.Success And StrStartPage <> "" And StrEndPage <> "" Then
@@ -539,12 +541,12 @@ Module 采集模块
         If Form1.CheckBox4.Checked And StrNextPageUrl <> "" Then
             RegexObj = New Regex("\S+/")
             Strhttp_Head = RegexObj.Match(StrSorceUrl).Value
-            StrNextPageUrl = Strhttp_Head & AAA.Value
+            StrNextPageUrl = Strhttp_Head & HttpUtility.HtmlDecode(AAA.Value)
         End If
 
         If StrNextPageUrl <> "" Then
             If FunSqlSelect(StrTextBox, "增加前缀") <> "" Then
-                StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & AAA.Value
+                StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & HttpUtility.HtmlDecode(AAA.Value)
             End If
             '过滤非法字符
             StrNextPageUrl = "http://" & Replace(StrNextPageUrl, "//", "/", 8)
@@ -624,7 +626,7 @@ Module 采集模块
         StrContent = StrCut(StrBody, StrStartContent, StrEndContent)
         If ArrItems.Count > 0 Then
             For Num = 0 To ArrItems.Count - 1
-                StrContent = Replace(StrContent, ArrItems(Num).Text, ArrSubItems(Num).Text)
+                StrContent = Replace(StrContent, ArrItems(Num), ArrSubItems(Num))
             Next Num
         End If
         If StrContent = "" Then Exit Sub
@@ -640,24 +642,24 @@ Module 采集模块
         LonMax = LonMax + 1
         ExecuteSQL("Insert Into " & StrTextBox & " (编号,网址,文章标题,文章内容,是否已发布) Values('" & LonMax & "','" & Replace(StrSorceUrl, "'", "''") & "','" & StrTitle & "','" & StrContent & "','" & "true')")
         '获取下一页
-        RegexObj = New Regex("(?<=" & StrStartPage & ")\S+(?=" & StrEndPage & ")", RegexOptions.IgnoreCase) '设置捕获内容
+        RegexObj = New Regex("(?<=" & Regex.Escape(StrStartPage) & ")\S+(?=" & Regex.Escape(StrEndPage) & ")", RegexOptions.IgnoreCase) '设置捕获内容
         strNumStart = RegexObj.Match(StrBody) '获取需要的内容
         Dim Strhttp As String
-        StrNextPageUrl = strNumStart.Value
+        StrNextPageUrl = HttpUtility.HtmlDecode(strNumStart.Value)
 
         If FunSqlSelect(StrTextBox, "网址自动获取前缀") = True Then
             RegexObj = New Regex("\S+/")
             Strhttp = RegexObj.Match(StrSorceUrl).Value
-            StrNextPageUrl = Strhttp & strNumStart.Value
+            StrNextPageUrl = Strhttp & HttpUtility.HtmlDecode(strNumStart.Value)
         End If
 
         If FunSqlSelect(StrTextBox, "增加前缀") <> "" Then
-            StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & strNumStart.Value
+            StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & HttpUtility.HtmlDecode(strNumStart.Value)
         End If
 
-        If strNumStart.Success Then
+        If strNumStart.Success And StrStartPage <> "" And StrEndPage <> "" Then
             IntPage = IntPage + 1
-            SubGatherContent3(StrNextPageUrl, StrStartTitle, StrEndTitle, StrReplaceOldTitle, StrReplaceNewTitle, StrStartContent, StrEndContent, StrStartPage, StrEndPage)
+            SubGatherContent4(StrNextPageUrl, StrStartTitle, StrEndTitle, StrReplaceOldTitle, StrReplaceNewTitle, StrStartContent, StrEndContent, StrStartPage, StrEndPage)
         Else
             IntPage = 0
         End If

@@ -171,11 +171,10 @@ Module 发布模块
             Application.DoEvents()
         Loop
         Dim htmlDoc As HtmlDocument = Form1.WebBrowser1.Document
-        ' Scanning starts at index 1, so Links(0) is never checked. The loop exits at the second
-        ' match and uses its href; with one match, that href is used after the pass; with none,
-        ' the same document is rescanned forever.
+        ' The loop exits at the second match and uses its href; with one match, that href is used
+        ' after the pass; a page with none is an error.
         Do Until StrRelplyUrl <> ""
-            For i = 1 To htmlDoc.Links.Count - 1
+            For i = 0 To htmlDoc.Links.Count - 1
                 Application.DoEvents()
                 If htmlDoc.Links(i).InnerText = "高級模式" Or htmlDoc.Links(i).InnerText = "高级模式" Then
                     StrRelplyUrl = htmlDoc.Links(i).GetAttribute("href")
@@ -185,11 +184,13 @@ Module 发布模块
                     End If
                 End If
             Next i
+            If StrRelplyUrl = "" Then Throw New Exception("没有找到高级模式链接！")
         Loop
         Form1.WebBrowser1.Navigate(StrRelplyUrl)
         Do While Form1.WebBrowser1.ReadyState <> WebBrowserReadyState.Complete
             Application.DoEvents()
         Loop
+        htmlDoc = Form1.WebBrowser1.Document
         Dim flag1, flag2 As Boolean
         flag1 = False : flag2 = False
         Do Until flag1 <> False And flag2 <> False '判断发布页控件是否加载完成

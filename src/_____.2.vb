@@ -11,8 +11,8 @@ Module 数据库操作
     '-------------------------------------------------------------------------------
     Public Sub ExecuteSQL(ByVal strSQL As String)
 
+        Dim SqlCon As OleDbConnection = Nothing
         Try
-            Dim SqlCon As OleDbConnection
             Dim SqlCom As OleDbCommand
             Dim strCon As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=|DataDirectory|\db1.mdb"
             SqlCon = New OleDbConnection(strCon)
@@ -22,15 +22,18 @@ Module 数据库操作
             SqlCon.Close()
             Exit Sub
         Catch ex As Exception
+            ObjSave = Nothing
             MsgBox(ex.Message)
+        Finally
+            If SqlCon IsNot Nothing Then SqlCon.Close()
         End Try
 
     End Sub
 
     Public Sub ExecuteSQL(ByVal strSQL As String, ByVal ParamArray Values() As Object)
 
+        Dim SqlCon As OleDbConnection = Nothing
         Try
-            Dim SqlCon As OleDbConnection
             Dim SqlCom As OleDbCommand
             Dim strCon As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=|DataDirectory|\db1.mdb"
             SqlCon = New OleDbConnection(strCon)
@@ -42,7 +45,10 @@ Module 数据库操作
             ObjSave = SqlCom.ExecuteScalar
             SqlCon.Close()
         Catch ex As Exception
+            ObjSave = Nothing
             MsgBox(ex.Message)
+        Finally
+            If SqlCon IsNot Nothing Then SqlCon.Close()
         End Try
 
     End Sub
@@ -153,10 +159,10 @@ Module 数据库操作
     Public Function UpdatesSQL(ByVal strSQL As String) As System.Data.DataTable
 
 
+        Dim SqlCon As OleDbConnection = Nothing
         Try
             Dim RowsCount As Object
             Dim DtSet As System.Data.DataTable
-            Dim SqlCon As OleDbConnection
             Dim SqlCom As OleDbCommand
             Dim strCon As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=|DataDirectory|\db1.mdb"
             SqlCon = New OleDbConnection(strCon)
@@ -170,6 +176,8 @@ Module 数据库操作
             SqlCon.Close()
         Catch ex As Exception
             MsgBox("ExecuteSQL过程出错：" + ex.Message)
+        Finally
+            If SqlCon IsNot Nothing Then SqlCon.Close()
         End Try
     End Function
 
@@ -285,8 +293,10 @@ Module 数据库操作
         Return ObjSave
     End Function
     Public Sub Compress()
-        Dim bak As String = System.IO.Directory.GetCurrentDirectory() + "\db1.mdb"
-        Dim bak1 As String = System.IO.Directory.GetCurrentDirectory() + "\bak.mdb"
+        '与连接字符串中的|DataDirectory|是同一个文件夹
+        Dim StrDataDirectory As String = If(AppDomain.CurrentDomain.GetData("DataDirectory"), AppDomain.CurrentDomain.BaseDirectory)
+        Dim bak As String = System.IO.Path.Combine(StrDataDirectory, "db1.mdb")
+        Dim bak1 As String = System.IO.Path.Combine(StrDataDirectory, "bak.mdb")
         Dim jet As New JRO.JetEngine
         jet.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & bak, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & bak1)
         System.IO.File.Delete(bak)

@@ -36,10 +36,9 @@ Module 字符串处理
     Public Sub FunList()
         ' The return value is discarded, and ObjSave is read next.
         FunSqlSelect(StrTextBox, "手工指定")
+        PubArrList.Clear()
         '如果返回对象不为空，那么才进行分割
         If ObjSave <> "" Then
-            ' PubArrList is not cleared before adding, so repeated calls with a non-empty setting
-            ' append duplicates. It is cleared only when the setting is empty.
             i = InStr(ObjSave, "|")
             Do While i > 0
                 Dim LenIt As Integer = Len(ObjSave)

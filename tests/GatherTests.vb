@@ -31,6 +31,9 @@ Public Class GatherTests
         StrUrl1.Clear()
         ThroughTitle(ListStart, "</ul>", Url("list_1.html"), "art_", "", 1)
         Assert.Equal({Url("art_1.html")}, StrUrl1.Cast(Of String)())
+        StrUrl1.Clear()
+        ThroughTitle("<ol>", "</ul>", Url("list_1.html"), "list_", "", 10)
+        Assert.Equal({Url("list_2.html")}, StrUrl1.Cast(Of String)())
     End Sub
 
     <Fact>
@@ -47,7 +50,10 @@ Public Class GatherTests
         Assert.DoesNotContain("<iframe", StrContent)
         Assert.DoesNotContain("<script", StrContent)
         SubGatherContent1(Url("art_2.html"), "<h1>", "</h1>", "", "", "<!--content-->", "<!--/content-->", "id=""next"" href=""", """>")
-        Assert.Equal(Url("art_2_2.html"), StrNextPageUrl)
+        Assert.Equal(Url("art_2_2.html?id=2&page=2"), StrNextPageUrl)
+        SubGatherContent1(Url("art_2.html"), "<h2>", "</h1>", "", "", "<!--content-->", "<!--/content-->", "id=""next"" href=""", """>[下一页]")
+        Assert.Equal("", StrTitle & "")
+        Assert.Equal(Url("art_2_2.html?id=2&page=2"), StrNextPageUrl)
         ExecuteSQL("UPDATE 配置 SET 是否过滤超链接='False', 过滤javascript脚本='False' WHERE 任务名称='t'")
         SubGatherContent1(Url("art_3.html"), "<h1>", "</h1>", "", "", "<!--content-->", "<!--/content-->", "", "")
         Assert.Contains("<a href=""http://www.example.com/"">", StrContent)
@@ -62,7 +68,7 @@ Public Class GatherTests
         Dim f As Form1 = Reopen()
         f.Button1.PerformClick()
         Dim Rows As DataTable = UpdatesSQL("select * from t where 编号 > 7 order by 编号")
-        Assert.Equal({Url("art_1.html"), Url("art_2.html"), Url("art_2_2.html"), Url("art_3.html")}, Rows.AsEnumerable().Select(Function(r) Trim(r("网址"))))
+        Assert.Equal({Url("art_1.html"), Url("art_2.html"), Url("art_2_2.html?id=2&page=2"), Url("art_3.html")}, Rows.AsEnumerable().Select(Function(r) Trim(r("网址"))))
         Assert.Equal({"Flase", "True", "Flase", "Flase"}, Rows.AsEnumerable().Select(Function(r) r("是否有分页")))
         Assert.Equal("第二篇文章(1)", Trim(Rows(2)("文章标题")))
         Assert.Contains("第二页", Rows(2)("文章内容"))
@@ -83,7 +89,7 @@ Public Class GatherTests
         Dim Shown As String = Application.OpenForms.OfType(Of 测试窗口)().Last().WebBrowser1.Text
         Assert.Contains("标题：第二篇文章", Shown)
         Assert.Contains("这是第二篇文章的第一页。", Shown)
-        Assert.Contains("下一页：" & Url("art_2_2.html"), Shown)
+        Assert.Contains("下一页：" & Url("art_2_2.html?id=2&page=2"), Shown)
         Assert.Equal(Url("art_2.html"), FunSqlSelect("t", "测试网址内容"))
         f.TextBox22.Text = Url("art_1.html")
         f.Button23.PerformClick()

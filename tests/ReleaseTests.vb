@@ -26,6 +26,13 @@ Public Class ReleaseTests
         Assert.Equal({"内容1", "内容2", "内容3"}, Posts.Select(Function(p) p.Content))
         Assert.Equal(Posts(1).Thread, Posts(2).Thread)
         Assert.NotEqual(Posts(0).Thread, Posts(1).Thread)
+        ' 高级模式 as the page's first link; a page without it is an error.
+        DZ专用采集软件.My.MyProject.Forms.Form1.WebBrowser1.DocumentText = "<a href=""" & Url("forum.php?mod=post&action=reply&tid=1") & """>高级模式</a>"
+        LonMax = 0
+        StrReleaseReply()
+        Assert.Equal(1, Server.Posts.Last().Thread)
+        DZ专用采集软件.My.MyProject.Forms.Form1.WebBrowser1.DocumentText = "<p>内容</p>"
+        Assert.Throws(Of Exception)(Sub() StrReleaseReply())
     End Sub
 
     <Fact>

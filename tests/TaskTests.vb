@@ -113,7 +113,13 @@ Public Class TaskTests
         Fresh()
         NewTask("任务一")
         AddRow("任务一", 1, "Flase")
+        ExecuteSQL("UPDATE 任务一 SET 文章内容=?", New String("x"c, 100000))
+        ExecuteSQL("UPDATE 任务一 SET 文章内容='内容1'")
+        Dim Db As String = IO.Path.Combine(AppDomain.CurrentDomain.GetData("DataDirectory"), "db1.mdb")
+        Dim Size As Long = FileLen(Db)
+        IO.Directory.SetCurrentDirectory(IO.Path.GetTempPath())
         Compress()
+        Assert.True(FileLen(Db) < Size)
         Assert.Equal("任务一", Trim(FunSqlSelect("任务一", "任务名称")))
         Assert.Equal(1, Count("任务一"))
     End Sub
