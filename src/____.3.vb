@@ -560,7 +560,6 @@ Module 采集模块
     Sub SubGather()
         StrUrl.Clear()
         StrUrl1.Clear()
-        PubArrList.Clear()
         If FunSqlSelect(StrTextBox, "网址范围") <> "" Then
             PagNumber(FunSqlSelect(StrTextBox, "网址范围"), FunSqlSelect(StrTextBox, "开始页码"), FunSqlSelect(StrTextBox, "结束页码"), FunSqlSelect(StrTextBox, "每页递增"))
         End If

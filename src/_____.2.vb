@@ -9,27 +9,6 @@ Module 数据库操作
     Public StrTextBox As String
     Public Textbox(31) As String
     '-------------------------------------------------------------------------------
-    Public Sub ExecuteSQL(ByVal strSQL As String)
-
-        Dim SqlCon As OleDbConnection = Nothing
-        Try
-            Dim SqlCom As OleDbCommand
-            Dim strCon As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=|DataDirectory|\db1.mdb"
-            SqlCon = New OleDbConnection(strCon)
-            SqlCon.Open()
-            SqlCom = New OleDbCommand(strSQL, SqlCon)
-            ObjSave = SqlCom.ExecuteScalar
-            SqlCon.Close()
-            Exit Sub
-        Catch ex As Exception
-            ObjSave = Nothing
-            MsgBox(ex.Message)
-        Finally
-            If SqlCon IsNot Nothing Then SqlCon.Close()
-        End Try
-
-    End Sub
-
     Public Sub ExecuteSQL(ByVal strSQL As String, ByVal ParamArray Values() As Object)
 
         Dim SqlCon As OleDbConnection = Nothing
@@ -44,6 +23,7 @@ Module 数据库操作
             Next
             ObjSave = SqlCom.ExecuteScalar
             SqlCon.Close()
+            Exit Sub
         Catch ex As Exception
             ObjSave = Nothing
             MsgBox(ex.Message)

@@ -46,8 +46,6 @@ Module 字符串处理
                 ObjSave = Right(ObjSave, LenIt - i) : i = InStr(ObjSave, "|")
                 PubArrList.Add(StrSpace)
             Loop
-        Else
-            PubArrList.Clear()
         End If
     End Sub
     Public Sub SubListView()
