@@ -316,7 +316,7 @@ Partial Public Class Form1
             ' with an empty table the controls keep their designer defaults.
             If tskdt.Rows.Count > 0 Then
                 SubUpdatesList(tskdt)
-                SubDate(tskdt)
+                SubDataBindings(tskdt)
                 SubRadioButton()
                 SubRadioButton1()
                 SubList()

@@ -22,8 +22,6 @@ Module 数据库操作
                 SqlCom.Parameters.AddWithValue("?", If(Value Is Nothing, "", Value))
             Next
             ObjSave = SqlCom.ExecuteScalar
-            SqlCon.Close()
-            Exit Sub
         Catch ex As Exception
             ObjSave = Nothing
             MsgBox(ex.Message)
@@ -34,51 +32,51 @@ Module 数据库操作
     End Sub
 
     Sub SubSaveCreate()
-        Dim Url, FuckClass, FuckEven, FuckEmail As String
+        Dim StrContentReplace, StrTimer, StrReleaseOption, StrReleaseObject As String
 
-        Dim FuckUrl As String = ""
+        Dim StrManualUrls As String = ""
         If Form1.ListBox2.Items.Count > 0 Then
             For i = 0 To Form1.ListBox2.Items.Count - 1 Step 1
-                FuckUrl = FuckUrl & Form1.ListBox2.Items(i) & "|"
+                StrManualUrls = StrManualUrls & Form1.ListBox2.Items(i) & "|"
             Next
         End If
-        Url = ""
+        StrContentReplace = ""
         If Form1.ListView1.Items.Count > 0 Then
             For i = 0 To Form1.ListView1.Items.Count - 1 Step 1
-                Url = Url + Form1.ListView1.Items(i).Text & "|" & Form1.ListView1.Items(i).SubItems(1).Text & "|"
+                StrContentReplace = StrContentReplace + Form1.ListView1.Items(i).Text & "|" & Form1.ListView1.Items(i).SubItems(1).Text & "|"
             Next
         End If
 
         '-------------------------------------------------------------------------------
 
-        FuckClass = ""
+        StrTimer = ""
         Select Case True
             Case Form1.RadioButton1.Checked = True
-                FuckClass = "关闭"
+                StrTimer = "关闭"
             Case Form1.RadioButton2.Checked = True
-                FuckClass = "每天"
+                StrTimer = "每天"
             Case Form1.RadioButton3.Checked = True
-                FuckClass = "每星期"
+                StrTimer = "每星期"
             Case Form1.RadioButton4.Checked = True
-                FuckClass = "间隔小时"
+                StrTimer = "间隔小时"
             Case Form1.RadioButton5.Checked = True
-                FuckClass = "仅一次"
+                StrTimer = "仅一次"
         End Select
-        FuckEven = ""
+        StrReleaseOption = ""
         Select Case True
             Case Form1.RadioButton6.Checked = True
-                FuckEven = "只采集不发布"
+                StrReleaseOption = "只采集不发布"
             Case Form1.RadioButton7.Checked = True
-                FuckEven = "采集后全部发布"
+                StrReleaseOption = "采集后全部发布"
             Case Form1.RadioButton8.Checked = True
-                FuckEven = "只发布不采集"
+                StrReleaseOption = "只发布不采集"
         End Select
-        FuckEmail = ""
+        StrReleaseObject = ""
         Select Case True
             Case Form1.ReleasePortal.Checked = True
-                FuckEmail = "发布到门户"
+                StrReleaseObject = "发布到门户"
             Case Form1.ReleaseBBS.Checked = True
-                FuckEmail = "发布到论坛"
+                StrReleaseObject = "发布到论坛"
         End Select
 
         ExecuteSQL("SELECT 任务名称 FROM 配置 WHERE 任务名称= ?", Textbox(1))
@@ -91,7 +89,7 @@ Module 数据库操作
                     ExecuteSQL("UPDATE 配置 SET 开始页码= ? WHERE 任务名称 = ?", Textbox(3), Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 结束页码= ? WHERE 任务名称 = ?", Textbox(4), Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 每页递增= ? WHERE 任务名称 = ?", Textbox(5), Textbox(1))
-                    ExecuteSQL("UPDATE 配置 SET 手工指定= ? WHERE 任务名称 = ?", FuckUrl, Textbox(1))
+                    ExecuteSQL("UPDATE 配置 SET 手工指定= ? WHERE 任务名称 = ?", StrManualUrls, Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 开始范围= ? WHERE 任务名称 = ?", Textbox(6), Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 结束范围= ? WHERE 任务名称 = ?", Textbox(7), Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 必须包含= ? WHERE 任务名称 = ?", Textbox(8), Textbox(1))
@@ -107,7 +105,7 @@ Module 数据库操作
                     ExecuteSQL("UPDATE 配置 SET 替换后字符= ? WHERE 任务名称 = ?", Textbox(16), Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 内容开始字符= ? WHERE 任务名称 = ?", Textbox(17), Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 内容结束字符= ? WHERE 任务名称 = ?", Textbox(18), Textbox(1))
-                    ExecuteSQL("UPDATE 配置 SET 内容替换字符= ? WHERE 任务名称 = ?", Url, Textbox(1))
+                    ExecuteSQL("UPDATE 配置 SET 内容替换字符= ? WHERE 任务名称 = ?", StrContentReplace, Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 内容正则过滤= ? WHERE 任务名称 = ?", Textbox(31), Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 是否过滤超链接= ? WHERE 任务名称 = ?", CStr(Form1.CheckBox1.Checked), Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 过滤iframe= ? WHERE 任务名称 = ?", CStr(Form1.CheckBox5.Checked), Textbox(1))
@@ -126,9 +124,9 @@ Module 数据库操作
                     ExecuteSQL("UPDATE 配置 SET 时间间隔= ? WHERE 任务名称 = ?", Textbox(26), Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 添加内容= ? WHERE 任务名称 = ?", Textbox(30), Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 发帖地址= ? WHERE 任务名称 = ?", Textbox(27), Textbox(1))
-                    ExecuteSQL("UPDATE 配置 SET 定时发布= ? WHERE 任务名称 = ?", FuckClass, Textbox(1))
-                    ExecuteSQL("UPDATE 配置 SET 发布选项= ? WHERE 任务名称 = ?", FuckEven, Textbox(1))
-                    ExecuteSQL("UPDATE 配置 SET 发布对象= ? WHERE 任务名称 = ?", FuckEmail, Textbox(1))
+                    ExecuteSQL("UPDATE 配置 SET 定时发布= ? WHERE 任务名称 = ?", StrTimer, Textbox(1))
+                    ExecuteSQL("UPDATE 配置 SET 发布选项= ? WHERE 任务名称 = ?", StrReleaseOption, Textbox(1))
+                    ExecuteSQL("UPDATE 配置 SET 发布对象= ? WHERE 任务名称 = ?", StrReleaseObject, Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 星期= ? WHERE 任务名称 = ?", Form1.ComboBox3.Text, Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 小时= ? WHERE 任务名称 = ?", Textbox(28), Textbox(1))
                     ExecuteSQL("UPDATE 配置 SET 任务开始= ? WHERE 任务名称 = ?", Textbox(29), Textbox(1))
@@ -141,19 +139,17 @@ Module 数据库操作
 
         Dim SqlCon As OleDbConnection = Nothing
         Try
-            Dim RowsCount As Object
             Dim DtSet As System.Data.DataTable
             Dim SqlCom As OleDbCommand
             Dim strCon As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=|DataDirectory|\db1.mdb"
             SqlCon = New OleDbConnection(strCon)
             SqlCon.Open()
             SqlCom = New OleDbCommand(strSQL, SqlCon)
-            RowsCount = SqlCom.ExecuteNonQuery
+            SqlCom.ExecuteNonQuery()
             da = New OleDbDataAdapter(SqlCom)
             DtSet = New System.Data.DataTable()
             da.Fill(DtSet)
             UpdatesSQL = DtSet
-            SqlCon.Close()
         Catch ex As Exception
             MsgBox("ExecuteSQL过程出错：" + ex.Message)
         Finally
@@ -168,7 +164,7 @@ Module 数据库操作
         Form1.ListBox1.ValueMember = "任务名称"
 
     End Sub
-    Sub SubDate(ByVal DataSet As DataTable)
+    Sub SubDataBindings(ByVal DataSet As DataTable)
         DataSet.AcceptChanges()
 
         Form1.TextBox1.DataBindings.Clear()
@@ -268,18 +264,18 @@ Module 数据库操作
         Form1.Release.DataBindings.Add(New Binding("text", DataSet, "已发布文章数"))
         Form1.NoRelease.DataBindings.Add(New Binding("text", DataSet, "未发布文章数"))
     End Sub
-    Public Function FunSqlSelect(ByVal TextName As String, ByVal TextValue As String)
-        ExecuteSQL("SELECT " & TextValue & " FROM 配置 WHERE 任务名称 = ?", TextName)
+    Public Function FunSqlSelect(ByVal StrTaskName As String, ByVal StrColumn As String)
+        ExecuteSQL("SELECT " & StrColumn & " FROM 配置 WHERE 任务名称 = ?", StrTaskName)
         Return ObjSave
     End Function
     Public Sub Compress()
         '与连接字符串中的|DataDirectory|是同一个文件夹
         Dim StrDataDirectory As String = If(AppDomain.CurrentDomain.GetData("DataDirectory"), AppDomain.CurrentDomain.BaseDirectory)
-        Dim bak As String = System.IO.Path.Combine(StrDataDirectory, "db1.mdb")
-        Dim bak1 As String = System.IO.Path.Combine(StrDataDirectory, "bak.mdb")
+        Dim StrDatabase As String = System.IO.Path.Combine(StrDataDirectory, "db1.mdb")
+        Dim StrCompacted As String = System.IO.Path.Combine(StrDataDirectory, "bak.mdb")
         Dim jet As New JRO.JetEngine
-        jet.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & bak, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & bak1)
-        System.IO.File.Delete(bak)
-        Rename(bak1, bak)
+        jet.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & StrDatabase, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & StrCompacted)
+        System.IO.File.Delete(StrDatabase)
+        Rename(StrCompacted, StrDatabase)
     End Sub
 End Module

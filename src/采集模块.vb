@@ -604,7 +604,7 @@ Module 采集模块
         Next
         Tbu1 = UpdatesSQL("select * from  配置")
         SubUpdatesList(Tbu1)
-        SubDate(Tbu1)
+        SubDataBindings(Tbu1)
         If ObjSelected IsNot Nothing Then Form1.ListBox1.SelectedValue = ObjSelected
 
     End Sub
@@ -674,7 +674,7 @@ Module 采集模块
         End If
         UpTable = UpdatesSQL("select * from  配置")
         SubUpdatesList(UpTable)
-        SubDate(UpTable)
+        SubDataBindings(UpTable)
     End Sub
     Sub NewTask(ByVal Text1 As String)
         Dim UpTable As DataTable
@@ -710,28 +710,28 @@ Module 采集模块
         Textbox(29) = ""
         Textbox(30) = ""
         Textbox(31) = ""
-        Dim template, ForumCode, PortalCode, AuthorCode, ReleaseCode As String
-        template = ""
-        AuthorCode = ""
-        ForumCode = ""
-        PortalCode = ""
-        ReleaseCode = ""
+        Dim StrManualUrls, StrTimer, StrReleaseOption, StrContentReplace, StrReleaseObject As String
+        StrManualUrls = ""
+        StrContentReplace = ""
+        StrTimer = ""
+        StrReleaseOption = ""
+        StrReleaseObject = ""
         Select Case True
             Case Form1.ReleasePortal.Checked
-                ReleaseCode = "发布到门户"
+                StrReleaseObject = "发布到门户"
             Case Form1.ReleaseBBS.Checked
-                ReleaseCode = "发布到论坛"
+                StrReleaseObject = "发布到论坛"
         End Select
 
         ExecuteSQL("SELECT 任务名称 FROM 配置 WHERE 任务名称='" & Textbox(1) & "'")
         If ObjSave = "" Then
             ExecuteSQL("CREATE TABLE " & Textbox(1) & "(编号 long,网址 char(225) ,文章标题 char(225),文章内容 Memo,是否已发布 text,是否有分页 text,primary key(网址))")
-            ExecuteSQL("Insert Into 配置 Values('" & Textbox(1) & " ','" & Form1.ComboBox1.Text & "','" & Textbox(2) & "','" & Textbox(3) & "','" & Textbox(4) & "','" & Textbox(5) & "','" & template & "','" & Textbox(6) & "','" & Textbox(7) & "','" & Textbox(8) & "','" & Textbox(9) & "','" & Textbox(10) & "','" & Form1.CheckBox3.Checked & "','" & Textbox(11) & "','" & Textbox(12) & "','" & Textbox(13) & "','" & Textbox(14) & "','" & Textbox(15) & "','" & Textbox(16) & "','" & Textbox(17) & "','" & Textbox(18) & "','" & AuthorCode & "','" & Textbox(31) & "','" & Form1.CheckBox1.Checked & "','" & Form1.CheckBox5.Checked & "','" & Form1.CheckBox6.Checked & "','" & Form1.CheckBox2.Checked & "','" & Textbox(19) & "','" & Textbox(20) & "','" & Textbox(21) & "','" & Form1.CheckBox4.Checked & "','" & Textbox(22) & "','" & Textbox(23) & "','" & Form1.ComboBox2.Text & "','" & Textbox(24) & "','" & Textbox(25) & "','" & Textbox(26) & "','" & ReleaseCode & "','" & Textbox(30) & "','" & Textbox(27) & "','" & ForumCode & "','" & Form1.ComboBox3.Text & "','" & Textbox(28) & "','" & Textbox(29) & "','" & PortalCode & "','0','0','0')")
+            ExecuteSQL("Insert Into 配置 Values('" & Textbox(1) & " ','" & Form1.ComboBox1.Text & "','" & Textbox(2) & "','" & Textbox(3) & "','" & Textbox(4) & "','" & Textbox(5) & "','" & StrManualUrls & "','" & Textbox(6) & "','" & Textbox(7) & "','" & Textbox(8) & "','" & Textbox(9) & "','" & Textbox(10) & "','" & Form1.CheckBox3.Checked & "','" & Textbox(11) & "','" & Textbox(12) & "','" & Textbox(13) & "','" & Textbox(14) & "','" & Textbox(15) & "','" & Textbox(16) & "','" & Textbox(17) & "','" & Textbox(18) & "','" & StrContentReplace & "','" & Textbox(31) & "','" & Form1.CheckBox1.Checked & "','" & Form1.CheckBox5.Checked & "','" & Form1.CheckBox6.Checked & "','" & Form1.CheckBox2.Checked & "','" & Textbox(19) & "','" & Textbox(20) & "','" & Textbox(21) & "','" & Form1.CheckBox4.Checked & "','" & Textbox(22) & "','" & Textbox(23) & "','" & Form1.ComboBox2.Text & "','" & Textbox(24) & "','" & Textbox(25) & "','" & Textbox(26) & "','" & StrReleaseObject & "','" & Textbox(30) & "','" & Textbox(27) & "','" & StrTimer & "','" & Form1.ComboBox3.Text & "','" & Textbox(28) & "','" & Textbox(29) & "','" & StrReleaseOption & "','0','0','0')")
         End If
         ExecuteSQL("SELECT 任务名称 FROM 配置 WHERE 任务名称='" & Textbox(1) & "'")
         UpTable = UpdatesSQL("select * from  配置")
         SubUpdatesList(UpTable)
-        SubDate(UpTable)
+        SubDataBindings(UpTable)
         Form1.ListBox2.SelectedValue = Text1
     End Sub
     '导出当前任务的采集规则（配置表中的一行，带架构的XML）
