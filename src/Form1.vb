@@ -323,8 +323,8 @@ Partial Public Class Form1
                 SubListView()
                 SubReleaseObject()
             End If
-            ' Contorl runs whether or not any configuration rows were found.
-            Contorl()
+            ' SubToolTip runs whether or not any configuration rows were found.
+            SubToolTip()
             ' The maximum size is pinned to the size at load, so the user can shrink the window
             ' but never make it larger than its starting size.
             Me.MaximumSize = Me.Size

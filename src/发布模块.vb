@@ -165,7 +165,7 @@ Module 发布模块
     Public Sub StrReleaseReply()
         Dim StrRelplyUrl As String = ""
         Dim i As Integer = 0
-        Dim kj As Integer = 0
+        Dim IntFound As Integer = 0
         Form1.WebBrowser1.ScriptErrorsSuppressed = True
         Do While Form1.WebBrowser1.ReadyState <> WebBrowserReadyState.Complete
             Application.DoEvents()
@@ -178,8 +178,8 @@ Module 发布模块
                 Application.DoEvents()
                 If htmlDoc.Links(i).InnerText = "高級模式" Or htmlDoc.Links(i).InnerText = "高级模式" Then
                     StrRelplyUrl = htmlDoc.Links(i).GetAttribute("href")
-                    kj += 1
-                    If kj = 2 Then
+                    IntFound += 1
+                    If IntFound = 2 Then
                         Exit Do
                     End If
                 End If

@@ -1,12 +1,12 @@
 ''' <summary>
-''' Module members are shared, so Contorl can be called without creating an instance; its only work
+''' Module members are shared, so SubToolTip can be called without creating an instance; its only work
 ''' is giving each listed control on Form1 a hover hint.
 ''' </summary>
 Module 控件模块
     '*********************************************************
     '为控件添加说明文本
     '*********************************************************
-    Sub Contorl()
+    Sub SubToolTip()
         Dim t1 As New ToolTip()
         ' Lets the tips appear even when this window is not the active one.
         t1.ShowAlways = True

@@ -277,7 +277,7 @@ Module 采集模块
     Sub SubGatherContent2(ByVal StrSorceUrl As String, ByVal StrStartTitle As String, ByVal StrEndTitle As String, ByVal StrReplaceOldTitle As String, ByVal StrReplaceNewTitle As String, ByVal StrStartContent As String, ByVal StrEndContent As String, ByVal StrStartPage As String, ByVal StrEndPage As String)
         Dim Num As Integer
         Dim RegexObj As Regex
-        Dim AAA As Match
+        Dim NextPageMatch As Match
         Dim MultiPage As Boolean
         Dim strNumStart As String
         Dim StrBody As String = ""
@@ -391,12 +391,12 @@ Module 采集模块
 
 
         RegexObj = New Regex("(?<=" & Regex.Escape(StrStartPage) & ")\S+(?=" & Regex.Escape(StrEndPage) & ")", RegexOptions.IgnoreCase) '设置捕获内容
-        AAA = RegexObj.Match(StrBody) '获取需要的内容
+        NextPageMatch = RegexObj.Match(StrBody) '获取需要的内容
 
         ExecuteSQL("select 网址 from " & StrTextBox & " where 网址='" & Replace(StrSorceUrl, "'", "''") & "'")
         If ObjSave <> "" Then Exit Sub
         LonMax = LonMax + 1
-        If AAA.Success And MultiPage Then '查找成功
+        If NextPageMatch.Success And MultiPage Then '查找成功
             ExecuteSQL("Insert Into " & StrTextBox & " (编号,网址,文章标题,文章内容,是否已发布,是否有分页) Values('" & LonMax & "','" & Replace(StrSorceUrl, "'", "''") & "','" & StrTitle & "','" & StrContent & "','" & "Flase','True')")
         Else
             ExecuteSQL("Insert Into " & StrTextBox & " (编号,网址,文章标题,文章内容,是否已发布,是否有分页) Values('" & LonMax & "','" & Replace(StrSorceUrl, "'", "''") & "','" & StrTitle & "','" & StrContent & "','" & "Flase','Flase')")
@@ -404,18 +404,18 @@ Module 采集模块
             Exit Sub
         End If
         '获取下一页
-        StrNextPageUrl = HttpUtility.HtmlDecode(AAA.Value)
+        StrNextPageUrl = HttpUtility.HtmlDecode(NextPageMatch.Value)
 
-        If AAA.Success Then '查找成功
+        If NextPageMatch.Success Then '查找成功
 
             If FunSqlSelect(StrTextBox, "网址自动获取前缀") = True Then
                 RegexObj1 = New Regex("\S+/")
                 Strhttp_Head = RegexObj1.Match(StrSorceUrl).Value
-                StrNextPageUrl = Strhttp_Head & HttpUtility.HtmlDecode(AAA.Value)
+                StrNextPageUrl = Strhttp_Head & HttpUtility.HtmlDecode(NextPageMatch.Value)
             End If
 
             If FunSqlSelect(StrTextBox, "增加前缀") <> "" Then
-                StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & HttpUtility.HtmlDecode(AAA.Value)
+                StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & HttpUtility.HtmlDecode(NextPageMatch.Value)
             End If
 
             '过滤非法字符
@@ -433,7 +433,7 @@ Module 采集模块
     Sub SubGatherContent1(ByVal StrSorceUrl As String, ByVal StrStartTitle As String, ByVal StrEndTitle As String, ByVal StrReplaceOldTitle As String, ByVal StrReplaceNewTitle As String, ByVal StrStartContent As String, ByVal StrEndContent As String, ByVal StrStartPage As String, ByVal StrEndPage As String)
         Dim Num As Integer
         Dim RegexObj As Regex
-        Dim AAA As Match
+        Dim NextPageMatch As Match
         Dim strNumStart As String
         Dim StrBody As String = ""
         Dim Strhttp_Head As String
@@ -531,22 +531,22 @@ Module 采集模块
         End If
 
         RegexObj = New Regex("(?<=" & Regex.Escape(StrStartPage) & ")\S+(?=" & Regex.Escape(StrEndPage) & ")", RegexOptions.IgnoreCase) '设置捕获内容
-        AAA = RegexObj.Match(StrBody) '获取需要的内容
+        NextPageMatch = RegexObj.Match(StrBody) '获取需要的内容
 
-        If AAA.Success And StrStartPage <> "" And StrEndPage <> "" Then
-            StrNextPageUrl = HttpUtility.HtmlDecode(AAA.Value)
+        If NextPageMatch.Success And StrStartPage <> "" And StrEndPage <> "" Then
+            StrNextPageUrl = HttpUtility.HtmlDecode(NextPageMatch.Value)
         Else
             StrNextPageUrl = ""
         End If
         If Form1.CheckBox4.Checked And StrNextPageUrl <> "" Then
             RegexObj = New Regex("\S+/")
             Strhttp_Head = RegexObj.Match(StrSorceUrl).Value
-            StrNextPageUrl = Strhttp_Head & HttpUtility.HtmlDecode(AAA.Value)
+            StrNextPageUrl = Strhttp_Head & HttpUtility.HtmlDecode(NextPageMatch.Value)
         End If
 
         If StrNextPageUrl <> "" Then
             If FunSqlSelect(StrTextBox, "增加前缀") <> "" Then
-                StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & HttpUtility.HtmlDecode(AAA.Value)
+                StrNextPageUrl = FunSqlSelect(StrTextBox, "增加前缀") & HttpUtility.HtmlDecode(NextPageMatch.Value)
             End If
             '过滤非法字符
             StrNextPageUrl = "http://" & Replace(StrNextPageUrl, "//", "/", 8)
