@@ -23,8 +23,6 @@ Module 发布模块
             Application.DoEvents()
         Loop
         Thread.Sleep(1000)
-        Dim flag1, flag2 As Boolean
-        flag1 = False : flag2 = False
         Dim htmlDoc As HtmlDocument = Form1.WebBrowser1.Document
         Form1.WebBrowser1.ScriptErrorsSuppressed = True
         ' A title already in the form is kept; only an empty field receives the scraped title.
@@ -107,8 +105,6 @@ Module 发布模块
             Application.DoEvents()
         Loop
         Thread.Sleep(1000)
-        Dim flag1, flag2 As Boolean
-        flag1 = False : flag2 = False
         Dim htmlDoc As HtmlDocument = Form1.WebBrowser1.Document
         Form1.WebBrowser1.ScriptErrorsSuppressed = True
         If htmlDoc.GetElementById("title").GetAttribute("value") = "" Then

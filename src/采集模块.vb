@@ -35,7 +35,6 @@ Module 采集模块
         objHttp = Nothing
         '转为本地编码
         GetBody = BytesToBstr(GetBody, Coding)
-        objHttp = Nothing
     End Function
     Function GetBody1(ByVal URL As String, Optional ByVal Coding As String = "GB2312") As Object
         Try
@@ -68,8 +67,8 @@ Module 采集模块
         On Error Resume Next
         Dim FirstNumber, LastNumber As Integer
         If InStr(StrContent, StrStart) = 0 Then Exit Function
-        FirstNumber = Int(InStr(StrContent, StrStart) + Len(StrStart))
-        LastNumber = Int(InStr(FirstNumber, StrContent, StrEnd))
+        FirstNumber = InStr(StrContent, StrStart) + Len(StrStart)
+        LastNumber = InStr(FirstNumber, StrContent, StrEnd)
         StrCut = Mid(StrContent, FirstNumber, LastNumber - FirstNumber)
     End Function
     Sub PagNumber(ByVal StrWebSite As String, ByVal StrStrat As Long, ByVal StrEnd As Long, Optional ByVal IntStep As Integer = 1)
@@ -84,9 +83,8 @@ Module 采集模块
         Dim m As Integer
 
 
-        Dim NumStart, NumEnd, j As Integer
+        Dim NumStart, NumEnd As Integer
         Dim StrOneself As String = ""
-        StrOneself = ""
         Select Case FunSqlSelect(StrTextBox, "网站编码")
             Case "自动"
                 StrOneself = GetBody1(StrUrl)
@@ -100,9 +98,8 @@ Module 采集模块
 
         End Select
         If StrOneself = "" Then Exit Sub
-        j = 1
-        NumStart = Int(InStr(StrOneself, StrStrUrl) + Len(StrStrUrl))
-        NumEnd = Int(InStr(NumStart, StrOneself, StrEndUrl))
+        NumStart = InStr(StrOneself, StrStrUrl) + Len(StrStrUrl)
+        NumEnd = InStr(NumStart, StrOneself, StrEndUrl)
         If StrEndUrl <> "" And NumEnd And InStr(StrOneself, StrStrUrl) > 0 Then
             StrOneself = Mid(StrOneself, NumStart, NumEnd - NumStart)
         End If
@@ -116,7 +113,7 @@ Module 采集模块
         End If
 
         If StrNotincluded <> "" Then
-            While Int(InStr(strNumStart.Value, StrNotincluded))
+            While InStr(strNumStart.Value, StrNotincluded)
                 strNumStart = strNumStart.NextMatch        '寻找下一个
 
                 If strNumStart.Success = False Then         '查找失败,跳到最后一处网址
@@ -126,7 +123,7 @@ Module 采集模块
         End If
 
         If StrContain <> "" Then
-            While Int(InStr(strNumStart.Value, StrContain)) = 0
+            While InStr(strNumStart.Value, StrContain) = 0
                 strNumStart = strNumStart.NextMatch        '寻找下一个
 
                 If strNumStart.Success = False Then         '查找失败,跳到下一网站
@@ -172,7 +169,7 @@ Module 采集模块
 
             If StrContain <> "" Then
 
-                While Int(InStr(strNumStart.Value, StrContain)) = 0
+                While InStr(strNumStart.Value, StrContain) = 0
                     strNumStart = strNumStart.NextMatch        '寻找下一个
 
                     If strNumStart.Success = False Then         '查找失败,跳到下一网站
@@ -373,7 +370,6 @@ Module 采集模块
 
         strNumStart = "(" & FunSqlSelect(StrTextBox, "内容正则过滤") & ")"
         If strNumStart <> "" Then
-            strNumStart1 = strNumStart
             RegexObj = New Regex(strNumStart, RegexOptions.IgnoreCase)
             StrContent = RegexObj.Replace(StrContent, "")
         End If
@@ -525,7 +521,6 @@ Module 采集模块
 
         strNumStart = "(" & FunSqlSelect(StrTextBox, "内容正则过滤") & ")"
         If strNumStart <> "" Then
-            strNumStart1 = strNumStart
             RegexObj = New Regex(strNumStart, RegexOptions.IgnoreCase)
             StrContent = RegexObj.Replace(StrContent, "")
         End If
@@ -598,7 +593,7 @@ Module 采集模块
             If Num.ToString <> "" Then
                 ExecuteSQL("UPDATE 配置 SET 采集文章总数= '" & Tb2.Rows.Count & "' WHERE 任务名称 = '" & S1 & "'")
                 ExecuteSQL("UPDATE 配置 SET 已发布文章数= '" & Tb3.Rows.Count & "' WHERE 任务名称 = '" & S1 & "'")
-                ExecuteSQL("UPDATE 配置 SET 未发布文章数= '" & CInt(Num.ToString) - CInt(Tb3.Rows.Count.ToString) & "' WHERE 任务名称 = '" & S1 & "'")
+                ExecuteSQL("UPDATE 配置 SET 未发布文章数= '" & Num - Tb3.Rows.Count & "' WHERE 任务名称 = '" & S1 & "'")
             End If
 
         Next
@@ -767,9 +762,8 @@ Module 采集模块
             Exit Function
         End If
         Dim r As New Regex(strPattern)
-        Dim MM As Boolean = r.IsMatch(StrInput)
+        FunRegular = r.IsMatch(StrInput)
 
-        FunRegular = MM
         Exit Function
     End Function
 
