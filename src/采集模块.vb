@@ -71,10 +71,10 @@ Module 采集模块
         LastNumber = InStr(FirstNumber, StrContent, StrEnd)
         StrCut = Mid(StrContent, FirstNumber, LastNumber - FirstNumber)
     End Function
-    Sub PagNumber(ByVal StrWebSite As String, ByVal StrStrat As Long, ByVal StrEnd As Long, Optional ByVal IntStep As Integer = 1)
+    Sub PagNumber(ByVal StrWebSite As String, ByVal LonStart As Long, ByVal LonEnd As Long, Optional ByVal IntStep As Integer = 1)
         '生成页数
         Dim Num As Long
-        For Num = StrStrat To StrEnd Step IntStep
+        For Num = LonStart To LonEnd Step IntStep
             StrUrl.Add(Replace(StrWebSite, "(*)", Num))
         Next
     End Sub
