@@ -145,7 +145,6 @@ Module 数据库操作
             SqlCon = New OleDbConnection(strCon)
             SqlCon.Open()
             SqlCom = New OleDbCommand(strSQL, SqlCon)
-            SqlCom.ExecuteNonQuery()
             da = New OleDbDataAdapter(SqlCom)
             DtSet = New System.Data.DataTable()
             da.Fill(DtSet)
